@@ -1,0 +1,62 @@
+Imports System.IO
+Imports System.Xml.Serialization
+
+''' <summary>
+''' Utility class to serialize configuration objects to xml and vice versa
+''' 
+''' -- Never expose this class to the user
+''' </summary>
+Public NotInheritable Class ObjectSerializer
+
+    Private Sub New()
+
+    End Sub
+
+    ''' <summary>
+    ''' serializes config object to xml by writing to streams
+    ''' </summary>
+    Public Shared Function Serialize(ByVal objectToSerialize As Object) As String
+        ' Any failure, including a Nothing argument, returns Nothing instead of throwing, so
+        ' callers get either XML text or Nothing.
+        Dim xmlString As String = String.Empty
+        Try
+            Dim textWriter As New StringWriter()
+            ' The serializer is built from the runtime type, so the XML root element follows the
+            ' object's actual class.
+            Dim xmlSerializer As New XmlSerializer(objectToSerialize.[GetType]())
+            xmlSerializer.Serialize(textWriter, objectToSerialize)
+            xmlString = textWriter.ToString()
+            xmlSerializer = Nothing
+            textWriter.Close()
+            textWriter.Dispose()
+        Catch ex As Exception
+            xmlString = Nothing
+        End Try
+        Return xmlString
+    End Function
+
+    ''' <summary>
+    ''' deserializes xml to config object
+    ''' </summary>
+    Public Shared Function Deserialize(Of T As New)(ByVal xml As String) As T
+        ' Null or empty xml returns a new T with its field defaults. Malformed xml returns
+        ' Nothing.
+        Dim ConfigObject As New T()
+        Try
+            If Not String.IsNullOrEmpty(xml) Then
+                ' prepare strem and serializer
+                Dim textReader As New StringReader(xml)
+                Dim xmlSerializer As New XmlSerializer(GetType(T))
+                'deserialize
+                ConfigObject = DirectCast(xmlSerializer.Deserialize(textReader), T)
+                'close the streams
+                xmlSerializer = Nothing
+                textReader.Close()
+                textReader.Dispose()
+            End If
+        Catch ex As Exception
+            ConfigObject = Nothing
+        End Try
+        Return ConfigObject
+    End Function
+End Class
