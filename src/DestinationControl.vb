@@ -93,9 +93,10 @@ Public Class DestinationControl
             uiWarnRadioButton.Checked = (dConfig.CreateFolder = "WARN")
             uiErrorRadioButton.Checked = (dConfig.CreateFolder = "ERROR")
 
-            Updating = False
         Catch ex As Exception
             LfMessageBox.Show(ex.Message, "Error", LfMessageBoxConfiguration.Error)
+        Finally
+            Updating = False
         End Try
 
 

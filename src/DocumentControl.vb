@@ -66,10 +66,11 @@ Public Class DocumentControl
             ' "Document Viewer". Save stores the combo's Text, so renaming an item changes what is
             ' stored.
             uiViewModeComboBox.SelectedItem = aDocumentClass.ViewMode
-            Updating = False
 
         Catch ex As Exception
             Laserfiche.UI.LfMessageBox.Show(ex.Message, "Error", Laserfiche.UI.LfMessageBoxConfiguration.OK_Error)
+        Finally
+            Updating = False
         End Try
     End Sub
 

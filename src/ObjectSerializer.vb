@@ -39,8 +39,8 @@ Public NotInheritable Class ObjectSerializer
     ''' deserializes xml to config object
     ''' </summary>
     Public Shared Function Deserialize(Of T As New)(ByVal xml As String) As T
-        ' Null or empty xml returns a new T with its field defaults. Malformed xml returns
-        ' Nothing.
+        ' Null or empty xml returns a new T with its field defaults. Malformed xml throws the
+        ' serializer's error.
         Dim ConfigObject As New T()
         Try
             If Not String.IsNullOrEmpty(xml) Then
@@ -55,7 +55,7 @@ Public NotInheritable Class ObjectSerializer
                 textReader.Dispose()
             End If
         Catch ex As Exception
-            ConfigObject = Nothing
+            Throw
         End Try
         Return ConfigObject
     End Function

@@ -60,10 +60,11 @@ Public Class RepositoryControl
             uiRepositoryNameTextBox.Text = aRepositoryClass.Name
             ' Assigning Checked can raise CheckedChanged, which is ignored while Updating is set.
             uiWindowsAuthCheckbox.Checked = aRepositoryClass.UseWindowsAuth
-            Updating = False
 
         Catch ex As Exception
             Laserfiche.UI.LfMessageBox.Show(ex.Message, "Error", Laserfiche.UI.LfMessageBoxConfiguration.OK_Error)
+        Finally
+            Updating = False
         End Try
     End Sub
 

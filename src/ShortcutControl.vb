@@ -61,10 +61,11 @@ Public Class ShortcutControl
             uiEntryByIDRadioButton.Checked = IIf(shortcutOptions.RetrieveByMethod = "ID", True, False)
             uiEntryByPathRadioButton.Checked = IIf(shortcutOptions.RetrieveByMethod = "PATH", True, False)
 
-            Updating = False
 
         Catch ex As Exception
             LfMessageBox.Show(ex.Message, "Error", LfMessageBoxConfiguration.ErrorOK)
+        Finally
+            Updating = False
         End Try
     End Sub
 

@@ -20,6 +20,20 @@ Public Class PanelTests
         Return panel
     End Function
 
+    ''' <summary>
+    ''' A stored value that is not XML: the panel shows the error (the test closes it), then saves the next edit.
+    ''' </summary>
+    Private Shared Function ValueAfterMalformedValue(Of T As {EditPanelControlBase, New})(textBoxName As String) As String
+        Dim panel As T
+        Using closer As New Timer With {.Interval = 200}
+            AddHandler closer.Tick, Sub() Application.OpenForms.Cast(Of Form).Where(Function(form) form.Text = "Error").ToList().ForEach(Sub(form) form.Close())
+            closer.Start()
+            panel = NewPanel(Of T)("not XML")
+        End Using
+        Find(Of TextboxEditControl)(panel, textBoxName).Text = "Typed"
+        Return CStr(panel.Value)
+    End Function
+
     <Fact>
     Public Sub ShortcutPanel()
         Dim panel = NewPanel(Of ShortcutControl)()
@@ -36,6 +50,8 @@ Public Class PanelTests
         Assert.False(Find(Of RadioButton)(filled, "uiEntryByIDRadioButton").Checked)
         Assert.Equal("\Invoices\%(Doc)", Find(Of TextboxEditControl)(filled, "uiEntryPathTextBox").Text)
         Assert.True(Find(Of CheckBox)(filled, "uiRootNodeCheckbox").Checked)
+
+        Assert.Equal("Typed", ObjectSerializer.Deserialize(Of ShortcutClass)(ValueAfterMalformedValue(Of ShortcutControl)("uiEntryIDTextBox")).ID)
     End Sub
 
     <Fact>
@@ -53,6 +69,8 @@ Public Class PanelTests
         Assert.Equal("%(Doc)", Find(Of TextboxEditControl)(filled, "uiFilenameTextBox").Text)
         Assert.Equal("C:\Out", Find(Of TextboxEditControl)(filled, "uiFolderTextBox").Text)
         Assert.Equal({False, True, False}, {Find(Of RadioButton)(filled, "uiCreateRadioButton").Checked, Find(Of RadioButton)(filled, "uiWarnRadioButton").Checked, Find(Of RadioButton)(filled, "uiErrorRadioButton").Checked})
+
+        Assert.Equal("Typed", ObjectSerializer.Deserialize(Of DestinationClass)(ValueAfterMalformedValue(Of DestinationControl)("uiFilenameTextBox")).FileName)
     End Sub
 
     <Fact>
@@ -69,6 +87,8 @@ Public Class PanelTests
         Assert.Equal("3", Find(Of TextboxEditControl)(filled, "uiPageNumberTextBox").Text)
         Assert.Equal("2", Find(Of TextboxEditControl)(filled, "uiVersionTextBox").Text)
         Assert.Equal("Metadata Dialog", Find(Of ComboBox)(filled, "uiViewModeComboBox").SelectedItem)
+
+        Assert.Equal("Typed", ObjectSerializer.Deserialize(Of DocumentClass)(ValueAfterMalformedValue(Of DocumentControl)("uiPageNumberTextBox")).OpenToPage)
     End Sub
 
     <Fact>
@@ -84,6 +104,8 @@ Public Class PanelTests
         Dim filled = NewPanel(Of RepositoryControl)(panel.Value)
         Assert.Equal("Repo", Find(Of TextboxEditControl)(filled, "uiRepositoryNameTextBox").Text)
         Assert.True(Find(Of CheckBox)(filled, "uiWindowsAuthCheckbox").Checked)
+
+        Assert.Equal("Typed", ObjectSerializer.Deserialize(Of RepositoryClass)(ValueAfterMalformedValue(Of RepositoryControl)("uiRepositoryNameTextBox")).Name)
     End Sub
 
 End Class
