@@ -174,30 +174,30 @@ Public Class CreateLfeShortcutActivityProxy
         MyBase.OnTokenRenamed(oldName, newName, source, part, data)
         ' Set if any option changed, so the summary is refreshed once rather than once per option.
         Dim isTokenReference As Boolean = False
-        Dim newmessage As String
-        Dim newerror As String
-        Dim newappend As String
-        Dim newproxy As String
+        Dim newDestinationOptions As String
+        Dim newRepositoryOptions As String
+        Dim newDocumentOptions As String
+        Dim newShortcutOptions As String
         ' CStr(Nothing) gives "", so an option that was never set is passed as an empty string.
         ' Success and LicenseDialog are not searched for tokens.
-        If TryUpdateNameOfTokens(CStr(ShortcutOptions), oldName, newName, part, data, newproxy) Then
+        If TryUpdateNameOfTokens(CStr(ShortcutOptions), oldName, newName, part, data, newShortcutOptions) Then
             ' Assigning through the property, not the field, raises OnPropertyChanged.
-            ShortcutOptions = newproxy
+            ShortcutOptions = newShortcutOptions
             NotifyPropertyRefresh(ShortcutOptionsPropertyName, False, True, True)
             isTokenReference = True
         End If
-        If TryUpdateNameOfTokens(CStr(RepositoryOptions), oldName, newName, part, data, newerror) Then
-            RepositoryOptions = newerror
+        If TryUpdateNameOfTokens(CStr(RepositoryOptions), oldName, newName, part, data, newRepositoryOptions) Then
+            RepositoryOptions = newRepositoryOptions
             NotifyPropertyRefresh(RepositoryOptionsPropertyName, False, True, True)
             isTokenReference = True
         End If
-        If TryUpdateNameOfTokens(CStr(DestinationOptions), oldName, newName, part, data, newmessage) Then
-            DestinationOptions = newmessage
+        If TryUpdateNameOfTokens(CStr(DestinationOptions), oldName, newName, part, data, newDestinationOptions) Then
+            DestinationOptions = newDestinationOptions
             NotifyPropertyRefresh(DestinationOptionsPropertyName, False, True, True)
             isTokenReference = True
         End If
-        If TryUpdateNameOfTokens(CStr(DocumentOptions), oldName, newName, part, data, newappend) Then
-            DocumentOptions = newappend
+        If TryUpdateNameOfTokens(CStr(DocumentOptions), oldName, newName, part, data, newDocumentOptions) Then
+            DocumentOptions = newDocumentOptions
             NotifyPropertyRefresh(DocumentOptionsPropertyName, False, True, True)
             isTokenReference = True
         End If
