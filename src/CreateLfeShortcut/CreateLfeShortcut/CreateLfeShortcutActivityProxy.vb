@@ -118,7 +118,7 @@ Public Class CreateLfeShortcutActivityProxy
         End Get
         Set(value As Boolean)
             ' A change is raised only when the flag actually flips.
-            If Not (_Success) = (value) Then
+            If _Success <> value Then
                 Dim oldValue = _Success
                 _Success = value
                 OnPropertyChanged(SuccessPropertyName, oldValue, value)
@@ -214,7 +214,7 @@ Public Class CreateLfeShortcutActivityProxy
         MyBase.Initialize(workflow)
         ' The workflow may be Nothing. No handler is attached in that case, and Uninitialize has
         ' the same guard.
-        If Not Object.Equals(workflow, Nothing) Then
+        If workflow IsNot Nothing Then
             AddHandler workflow.ActivityPropertyChanged, AddressOf Workflow_ActivityPropertyChanged
         End If
 
@@ -223,7 +223,7 @@ Public Class CreateLfeShortcutActivityProxy
     Public Overrides Sub Uninitialize(workflow As IWorkflow)
         MyBase.Uninitialize(workflow)
 
-        If Not Object.Equals(workflow, Nothing) Then
+        If workflow IsNot Nothing Then
             ' Must mirror the AddHandler in Initialize. A handler left attached keeps the workflow
             ' holding a reference to this proxy and delivering events to it.
             RemoveHandler workflow.ActivityPropertyChanged, AddressOf Workflow_ActivityPropertyChanged
