@@ -6,8 +6,8 @@ Partial Class LicenseControl
     <System.Diagnostics.DebuggerNonUserCode()> _
     Protected Overrides Sub Dispose(ByVal disposing As Boolean)
         Try
-            If disposing AndAlso Me.componentsField IsNot Nothing Then
-                Me.componentsField.Dispose()
+            If disposing AndAlso Me.components IsNot Nothing Then
+                Me.components.Dispose()
             End If
         Finally
             MyBase.Dispose(disposing)
@@ -15,7 +15,7 @@ Partial Class LicenseControl
     End Sub
 
     'Required by the Windows Form Designer
-    Private componentsField As System.ComponentModel.IContainer
+    Private components As System.ComponentModel.IContainer
 
     'NOTE: The following procedure is required by the Windows Form Designer
     'It can be modified using the Windows Form Designer.  

@@ -39,12 +39,12 @@ Public Class LicenseControl
     Private Sub lblSetup_MouseEnter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lblSetup.MouseEnter
         ' The label is tinted to RGB 184,209,248 while the pointer is over it, and MouseLeave sets
         ' RGB 219,235,253.
-        Me.lblSetup.BackColor = System.Drawing.Color.FromArgb(CType(CType(184, Byte), Integer), CType(CType(209, Byte), Integer), CType(CType(248, Byte), Integer))
+        Me.lblSetup.BackColor = System.Drawing.Color.FromArgb(184, 209, 248)
 
     End Sub
 
     Private Sub lblSetup_MouseLeave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lblSetup.MouseLeave
-        Me.lblSetup.BackColor = System.Drawing.Color.FromArgb(CType(CType(219, Byte), Integer), CType(CType(235, Byte), Integer), CType(CType(253, Byte), Integer))
+        Me.lblSetup.BackColor = System.Drawing.Color.FromArgb(219, 235, 253)
 
     End Sub
 #End Region
