@@ -58,8 +58,8 @@ Public Class ShortcutControl
             uiEntryPathTextBox.Text = shortcutOptions.Path
             uiRootNodeCheckbox.Checked = shortcutOptions.OpenAsRoot
             ' A RetrieveByMethod other than "ID" or "PATH" leaves both buttons unchecked.
-            uiEntryByIDRadioButton.Checked = IIf(shortcutOptions.RetrieveByMethod = "ID", True, False)
-            uiEntryByPathRadioButton.Checked = IIf(shortcutOptions.RetrieveByMethod = "PATH", True, False)
+            uiEntryByIDRadioButton.Checked = (shortcutOptions.RetrieveByMethod = "ID")
+            uiEntryByPathRadioButton.Checked = (shortcutOptions.RetrieveByMethod = "PATH")
 
 
         Catch ex As Exception
