@@ -94,7 +94,7 @@ Public Class DestinationControl
             uiErrorRadioButton.Checked = (dConfig.CreateFolder = "ERROR")
 
         Catch ex As Exception
-            LfMessageBox.Show(ex.Message, "Error", LfMessageBoxConfiguration.Error)
+            LfMessageBox.Show(ex.Message, "Error", LfMessageBoxConfiguration.OK_Error)
         Finally
             Updating = False
         End Try

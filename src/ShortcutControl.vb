@@ -63,7 +63,7 @@ Public Class ShortcutControl
 
 
         Catch ex As Exception
-            LfMessageBox.Show(ex.Message, "Error", LfMessageBoxConfiguration.ErrorOK)
+            LfMessageBox.Show(ex.Message, "Error", LfMessageBoxConfiguration.OK_Error)
         Finally
             Updating = False
         End Try

@@ -21,8 +21,6 @@ Namespace Laserfiche.UI
 
     Public Enum LfMessageBoxConfiguration
         OK_Error
-        ErrorOK
-        [Error]
     End Enum
 
     Public NotInheritable Class LfMessageBox
@@ -31,7 +29,7 @@ Namespace Laserfiche.UI
         End Sub
 
         ''' <summary>
-        ''' Each configuration is an error with an OK button.
+        ''' OK_Error shows an error with an OK button.
         ''' </summary>
         Public Shared Function Show(text As String, caption As String, configuration As LfMessageBoxConfiguration) As DialogResult
             Return MessageBox.Show(text, caption, MessageBoxButtons.OK, MessageBoxIcon.Error)
