@@ -23,10 +23,9 @@ Public NotInheritable Class ObjectSerializer
             Dim textWriter As New StringWriter()
             ' The serializer is built from the runtime type, so the XML root element follows the
             ' object's actual class.
-            Dim xmlSerializer As New XmlSerializer(objectToSerialize.[GetType]())
+            Dim xmlSerializer As New XmlSerializer(objectToSerialize.GetType())
             xmlSerializer.Serialize(textWriter, objectToSerialize)
             xmlString = textWriter.ToString()
-            xmlSerializer = Nothing
             textWriter.Close()
             textWriter.Dispose()
         Catch ex As Exception
@@ -42,21 +41,16 @@ Public NotInheritable Class ObjectSerializer
         ' Null or empty xml returns a new T with its field defaults. Malformed xml throws the
         ' serializer's error.
         Dim ConfigObject As New T()
-        Try
-            If Not String.IsNullOrEmpty(xml) Then
-                ' prepare strem and serializer
-                Dim textReader As New StringReader(xml)
-                Dim xmlSerializer As New XmlSerializer(GetType(T))
-                'deserialize
-                ConfigObject = DirectCast(xmlSerializer.Deserialize(textReader), T)
-                'close the streams
-                xmlSerializer = Nothing
-                textReader.Close()
-                textReader.Dispose()
-            End If
-        Catch ex As Exception
-            Throw
-        End Try
+        If Not String.IsNullOrEmpty(xml) Then
+            ' prepare the stream and serializer
+            Dim textReader As New StringReader(xml)
+            Dim xmlSerializer As New XmlSerializer(GetType(T))
+            'deserialize
+            ConfigObject = DirectCast(xmlSerializer.Deserialize(textReader), T)
+            'close the streams
+            textReader.Close()
+            textReader.Dispose()
+        End If
         Return ConfigObject
     End Function
 End Class
