@@ -195,7 +195,7 @@ Public Class CreateLfeShortcutActivity
                     End If
 
                     If (String.IsNullOrEmpty(DocumentOptions_New.OpenVersion) = False) Then
-                        xmlEntry.SetAttribute("version", DocumentOptions_New.OpenVersion.ToString)
+                        xmlEntry.SetAttribute("version", DocumentOptions_New.OpenVersion)
                     End If
 
                     ' Any other ViewMode writes no mode attribute.
